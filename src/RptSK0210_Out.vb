@@ -1097,7 +1097,7 @@ Public Class RptSK0210_Out
                                 ElseIf .mintKey = 2 Then
                                     lbl7To.Text = Format(gPara基本(.mintKey).lngTo, "00:00")
                                 Else
-                                    lbl7To.Text = gPara基本(30).lngTo
+                                    lbl7To.Text = gPara基本(.mintKey).lngTo
                                 End If
                             End If
                             lbl7.Visible = True
@@ -1108,7 +1108,7 @@ Public Class RptSK0210_Out
                             ElseIf .mintKey = 2 Then
                                 lbl7From.Text = Format(gPara基本(.mintKey).lngFrom, "00:00")
                             Else
-                                lbl7From.Text = gPara基本(30).lngFrom
+                                lbl7From.Text = gPara基本(.mintKey).lngFrom
                             End If
                         End If
                     Case 15

@@ -91,6 +91,18 @@ Public Class RptSK0210_OutTests
                         " | サイズ | 発注 日付 | 時刻 | ～ | 2026/12/01 | 2026/12/31 | 09:30 |  | 検索条件 | 出力順  伝票順 | カラー | 仕入数", head)
     End Sub
 
+    ''' <summary>Condition slot 7 prints the range of the item that its key names.</summary>
+    <Fact>
+    Public Sub ConditionSlot7PrintsItsOwnRange()
+        Dim komoku = ds.Tables("KOMOKU")
+        komoku.Rows.Add(13, 13, 5, 0, 0, "", 0, 0)
+        komoku.Rows.Add(5, 0, 0, 1, 1, "商品*区分", 3, 8)
+        komoku.Rows.Add(30, 0, 0, 0, 0, "", 100, 200)
+        subM()
+
+        Assert.Contains("| 商品 区分 | ～ | 3 | 8 |", fncLines(fncRun(), "GrpHead").Single)
+    End Sub
+
     <Fact>
     Public Sub WithoutDetailFlagFootersStillPrintTheirTotals()
         ds.Tables("PARAM").Rows(0)("CHKFLAG") = 0
