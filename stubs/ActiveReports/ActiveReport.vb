@@ -1,8 +1,6 @@
 ' Stand-in for the commercial banded report engine, written from the calls of SK0210's report:
 ' it loads the embedded layout, fetches rows, breaks groups and prints each section as one text
 ' line into Document. It has no pages and draws nothing.
-Imports System.Globalization
-Imports System.Reflection
 
 ''' <summary>
 ''' A report: the sections of its layout, the unbound fields and the Document that Run prints.
@@ -42,7 +40,7 @@ Public Class ActiveReport
     End Sub
 
     Private Shared Function fncCreate(ByVal element As XElement) As Object
-        Dim obj As Object = Activator.CreateInstance(GetType(ActiveReport).Assembly.GetType(GetType(ActiveReport).Namespace & "." & element.Name.LocalName, True))
+        Dim obj As Object = Activator.CreateInstance(Type.GetType(GetType(Section).Namespace & "." & element.Name.LocalName, True))
         For Each attr In element.Attributes
             Dim prop As PropertyInfo = obj.GetType.GetProperty(attr.Name.LocalName)
             prop.SetValue(obj, Convert.ChangeType(attr.Value, prop.PropertyType, CultureInfo.InvariantCulture))
