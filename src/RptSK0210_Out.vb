@@ -536,19 +536,12 @@ Public Class RptSK0210_Out
     Private Sub RptSk0210_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
 
         Dim FoundRows As DataRow
-        Dim i_D As Integer '項目データテーブルカウンタ
         Dim key(0) As Object
         Dim keyMaker(0) As Object
         Dim keyTanto(0) As Object
         Dim keyHinban(1) As Object
         Dim KeyBumon(0) As Object
         Dim keyKikak(2) As Object
-
-        Dim Col_Max As Integer
-
-        Col_Max = gDBTableM.Columns.Count
-
-        i_D = 0
 
         ' When gDBTableM is empty, mintDitailMax - 1 is -1, so the first call ends the report with
         ' no rows.
