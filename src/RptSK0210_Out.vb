@@ -533,7 +533,7 @@ Public Class RptSK0210_Out
     ''' Called once per row. It sets EOF when every row has been fetched; otherwise it fills every
     ''' field from Row_M and the master-table lookups, then advances mintI.
     ''' </summary>
-    Private Sub RptSk0210_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
+    Private Sub RptSk0210_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
 
         Dim FoundRows As DataRow
         Dim key(0) As Object
